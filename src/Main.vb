@@ -15,7 +15,7 @@ Friend Class Main
 
     Private Sub Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Icon = LoadIcon(Application.ExecutablePath, 32512, 48, 48)
-        If IsUserAnAdmin() = False Then Text &= " - You do not have administrator privilege"
+        If UserIsAdmin() = False Then Text &= " - You do not have administrator privilege"
         SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserMouse, True)
         DrawBackground()
         W = New Wizard(Me, New Point(5, 40))
