@@ -52,7 +52,7 @@ Friend Class POptions
         Try
             ' OpenSubKey returns Nothing when the key is missing, which throws here and falls back
             ' to English.
-            CbB.Text = CStr(Registry.CurrentUser.OpenSubKey("Software\VELDEDEX\RegToy").GetValue("Language", "English"))
+            CbB.Text = CStr(Registry.CurrentUser.OpenSubKey(Utils.RTSubKey).GetValue("Language", "English"))
         Catch
             CbB.Text = "English"
         End Try
