@@ -59,8 +59,9 @@ Friend Class PDestination
         Catch ex As Exception
             Return ex.Message
         End Try
-        ' A relative path has an empty root and "\RegToy" has "\", while "C:\RegToy" gives "C:\".
-        If pathRoot.Length = 0 Or pathRoot.Length = 1 Then
+        ' A relative path has an empty root and "\RegToy" has "\", while "C:\RegToy" gives "C:\". Where "/"
+        ' is the directory separator, "/" is the root of every full path.
+        If pathRoot.Length = 0 Or (pathRoot.Length = 1 And Not (pathRoot = "/" And IO.Path.DirectorySeparatorChar = "/"c)) Then
             Return 1
         ElseIf Not System.IO.Directory.Exists(pathRoot) Then
             Return 2

@@ -15,7 +15,7 @@ Friend Class PReady
         If InstallationInformation.CreateStartMenuIcon Then TB.AppendText("Create a Start Menu folder" & XD)
         If InstallationInformation.CreateDesktopIcon Then TB.AppendText("Create a Desktop Icon" & XD)
         TB.AppendText("Language : " & InstallationInformation.SelectedLanguage & XD)
-        If InstallationInformation.DeleteSettings Then TB.AppendText("Delete previous version's custom setting")
+        If InstallationInformation.DeleteSettings Then TB.AppendText("Delete previous version's custom setting" & XD)
         If InstallationInformation.FilesToNGEN.Count > 0 Then
             TB.AppendText("Generate Native Image for :")
             For Each S As String In InstallationInformation.FilesToNGEN
