@@ -25,7 +25,7 @@ typedef struct { uint32_t d1; uint16_t d2, d3; uint8_t d4[8]; } GUID;
 #define REGDB_E_CLASSNOTREG ((HRESULT)0x80040154)
 #define FIELD 4096
 
-/* Windows loads an executable at this base; any non-zero handle will do. */
+/* The one module handle handed out: any non-zero value will do, as nothing reads through it. */
 static char module;
 
 void *GetModuleHandle(const char *name) { (void)name; return &module; }
@@ -54,6 +54,7 @@ static int ole_guid(const GUID *g, uint32_t d1)
 enum { PATH, ARGUMENTS, WORKDIR, DESCRIPTION, ICONPATH, TEXT_FIELDS };
 static const char *names[] = {"Path", "Arguments", "WorkingDirectory", "Description", "IconPath",
                               "IconIndex", "Hotkey", "ShowCmd"};
+#define NAMES (int)(sizeof names / sizeof *names)
 
 typedef struct Link {
     void **link_vtbl;    /* IUnknown + IShellLinkW */
@@ -61,7 +62,6 @@ typedef struct Link {
     uint32_t refs;
     char text[TEXT_FIELDS][FIELD]; /* UTF-8 */
     int icon_index, hotkey, show_cmd;
-    char file[FIELD];
 } Link;
 
 static Link *from_persist(void *p) { return (Link *)((char *)p - offsetof(Link, persist_vtbl)); }
@@ -148,17 +148,17 @@ static void unix_path(const WCHAR *name, char *out)
 static HRESULT Load(void *p, const WCHAR *name, uint32_t mode)
 {
     Link *l = from_persist(p);
-    char line[FIELD + 32];
+    char file[FIELD], line[FIELD + 32];
     (void)mode;
-    unix_path(name, l->file);
-    FILE *f = fopen(l->file, "r");
+    unix_path(name, file);
+    FILE *f = fopen(file, "r");
     if (!f) return E_FAIL;
     while (fgets(line, sizeof line, f)) {
         char *eq = strchr(line, '=');
         if (!eq) continue;
         *eq++ = 0;
         eq[strcspn(eq, "\n")] = 0;
-        for (int i = 0; i < 8; i++) {
+        for (int i = 0; i < NAMES; i++) {
             if (strcmp(line, names[i]) != 0) continue;
             if (i < TEXT_FIELDS) snprintf(l->text[i], FIELD, "%s", eq);
             else if (i == TEXT_FIELDS) l->icon_index = atoi(eq);
@@ -170,17 +170,18 @@ static HRESULT Load(void *p, const WCHAR *name, uint32_t mode)
     return S_OK;
 }
 
+/* ShellShortcut.Save always names the file, so the current file is never needed. */
 static HRESULT Save(void *p, const WCHAR *name, int remember)
 {
     Link *l = from_persist(p);
     char file[FIELD];
-    if (name) unix_path(name, file); else snprintf(file, FIELD, "%s", l->file);
+    (void)remember;
+    unix_path(name, file);
     FILE *f = fopen(file, "w");
     if (!f) return E_FAIL;
     for (int i = 0; i < TEXT_FIELDS; i++) fprintf(f, "%s=%s\n", names[i], l->text[i]);
     fprintf(f, "IconIndex=%d\nHotkey=%d\nShowCmd=%d\n", l->icon_index, l->hotkey, l->show_cmd);
     fclose(f);
-    if (remember) snprintf(l->file, FIELD, "%s", file);
     return S_OK;
 }
 
