@@ -76,7 +76,10 @@ Public Class InstallTests
 
     <Fact>
     Sub CompleteShowsTheDetailsAndLaunchesStartCenter()
-        Using Window As Main = OpenAt(Of PComplete)()
+        Using Window As Main = OpenAt(Of PDestination)()
+            ' Mono has no Programs folder: a Start Menu folder would land at /RegToy.
+            Find(Of CheckBox)(Window, "CBsm").Checked = False
+            MoveTo(Of PComplete)(Window)
             Dim Details As String = Nothing
             WhenModal(Sub() Find(Of Button)(Window, "Butview").PerformClick(), Sub(Box)
                                                             Details = Box.Controls.OfType(Of TextBox)().Single().Text

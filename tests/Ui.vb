@@ -39,7 +39,10 @@ Friend Module Ui
     ''' Opens the window and clicks Next until page T shows, with a new folder as the destination.
     ''' </summary>
     Function OpenAt(Of T As Control)() As Main
-        Dim Window As Main = OpenMain()
+        Return MoveTo(Of T)(OpenMain())
+    End Function
+
+    Function MoveTo(Of T As Control)(ByVal Window As Main) As Main
         For Steps As Integer = 1 To 6
             If Page(Of T)(Window).Visible Then Exit For
             If Page(Of PDestination)(Window).Visible Then Find(Of TextBox)(Page(Of PDestination)(Window), "TB").Text = IO.Path.Combine(NewFolder(), "RegToy")
