@@ -48,8 +48,8 @@ Class Wizard
     End Sub
 
     Public Sub NextPage()
-        If Current = L.Count - 1 AndAlso CurrentPage.Finish() Then
-            RaiseEvent FinishWizard()
+        If Current = L.Count - 1 Then
+            If CurrentPage.Finish() Then RaiseEvent FinishWizard()
         ElseIf CurrentPage.Finish() Then
             DirectCast(CurrentPage, Control).Visible = False
             Current += 1
@@ -70,6 +70,7 @@ Class Wizard
     End Sub
 
     Public Sub ExitWizard()
+        If CurrentPage IsNot Nothing Then DirectCast(CurrentPage, Control).Visible = False
         Current = L.Count - 1
         DirectCast(CurrentPage, Control).Visible = True
     End Sub
