@@ -66,6 +66,8 @@ Friend Class PDestination
         ElseIf Not System.IO.Directory.Exists(pathRoot) Then
             Return 2
         End If
+        ' A network share's root, such as "\\server\share", names no drive and is no CD-ROM.
+        If pathRoot.StartsWith("\\") Then Return ""
         Dim driveInfo As New System.IO.DriveInfo(pathRoot)
         If driveInfo.DriveType = System.IO.DriveType.CDRom Then
             Return 2
