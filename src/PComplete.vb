@@ -22,6 +22,7 @@ Friend Class PComplete
         t.Dock = DockStyle.Fill
         f.Controls.Add(t)
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Public Sub Begin() Implements IWizardPage.Begin

@@ -59,7 +59,9 @@ Public Class VistaButton
             Dim pen As New Pen(brush)
             ' Width - 1 and Height - 1 keep the right and bottom border lines inside the client
             ' area.
-            pevent.Graphics.DrawPath(pen, GetPath(Width - 1, Height - 1))
+            Dim outline As GraphicsPath = GetPath(Width - 1, Height - 1)
+            pevent.Graphics.DrawPath(pen, outline)
+            outline.Dispose()
             pen.Dispose()
             brush.Dispose()
             ' For a 75x24 button, fillRect becomes 2,2,71,20, and halving gives height 10 for the
@@ -98,9 +100,14 @@ Public Class VistaButton
             Dim brushtext As New SolidBrush(Me.ForeColor)
             pevent.Graphics.DrawString(Text, Font, brushtext, layoutRect, format)
             brushtext.Dispose()
+            format.Dispose()
             ' The 4-pixel pen is centred on the control's outline, so only its inner half is
             ' visible.
-            If Focused Then pevent.Graphics.DrawRectangle(New Pen(PressedColors.FillColor2, 4), rect)
+            If Focused Then
+                Dim focuspen As New Pen(PressedColors.FillColor2, 4)
+                pevent.Graphics.DrawRectangle(focuspen, rect)
+                focuspen.Dispose()
+            End If
         End With
     End Sub
 
