@@ -17,7 +17,7 @@ Public Class GlobalElement
     ''' Carriage return plus line feed; ReadOnly rather than Const because Convert.ToChar is not a
     ''' constant expression.
     ''' </summary>
-    Public Shared ReadOnly XD As String = Convert.ToChar(13) + Convert.ToChar(10)
+    Public Shared ReadOnly CrLf As String = Convert.ToChar(13) + Convert.ToChar(10)
 
 #End Region
 
@@ -37,7 +37,7 @@ Public Class GlobalElement
     Public Shared ReadOnly Strings() As String = { _
     "You must enter a valid full path with drive letter; for example: C:\RegToy", _
     "The drive you selected does not exist or is not accessible. Please select another.", _
-    "The folder :" + XD + "{0}" + XD + "already exists" + XD + "Would you like to install to that folder anyway ?" _
+    "The folder :" + CrLf + "{0}" + CrLf + "already exists" + CrLf + "Would you like to install to that folder anyway ?" _
     }
 #End Region
 

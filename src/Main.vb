@@ -59,7 +59,7 @@ Friend Class Main
 
     Private Sub Butcancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butcancel.Click
         ' Button2 makes No the default answer.
-        If MessageBox.Show("The installation is not yet complete ." & XD & "Are you sure you want to exit ?", "RegToy Setup", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then Close()
+        If MessageBox.Show("The installation is not yet complete ." & CrLf & "Are you sure you want to exit ?", "RegToy Setup", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then Close()
     End Sub
 
     Private Sub Butnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butnext.Click

@@ -35,11 +35,11 @@ Friend Class PInstall
     Private Sub RunStep(ByVal Name As String, ByVal DoStep As Action)
         Lbstep.Text = Name & " ..."
         Lbstep.Refresh()
-        InstallationInformation.Detail &= Name & XD
+        InstallationInformation.Detail &= Name & CrLf
         Try
             DoStep()
         Catch ex As Exception
-            InstallationInformation.Detail &= "     Failed : " & ex.Message & XD
+            InstallationInformation.Detail &= "     Failed : " & ex.Message & CrLf
         End Try
     End Sub
 

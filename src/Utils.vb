@@ -13,7 +13,7 @@ Imports System.Security.Principal
     ''' <summary>
     ''' Carriage return plus line feed, used to break lines inside the messages below.
     ''' </summary>
-    Public Shared ReadOnly XD As String = Convert.ToChar(13) & Convert.ToChar(10)
+    Public Shared ReadOnly CrLf As String = Convert.ToChar(13) & Convert.ToChar(10)
     Public Const InstallationSize As String = "6.3"
     Public Const Version As String = "0.7.4.0"
     Public Const DateCreated As String = "2009/1/25"
@@ -30,7 +30,7 @@ Imports System.Security.Principal
     Public Shared ReadOnly Strings() As String = _
     {"You must enter a valid full path with drive letter; for example: C:\RegToy", _
     "The drive you selected does not exist or is not accessible. Please select another.", _
-    "The folder :" & XD & "{0}" & XD & "already exists" & XD & "Would you like to install to that folder anyway ?"}
+    "The folder :" & CrLf & "{0}" & CrLf & "already exists" & CrLf & "Would you like to install to that folder anyway ?"}
 
     ''' <summary>
     ''' IsInRole checks the current process token, so under UAC an administrator running without

@@ -50,12 +50,12 @@ Public Class InstallTests
         Using Link As New ShellShortcut(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\RegToy.lnk")
             Assert.Equal(Destination & "\StartCenter.exe", Link.Path)
         End Using
-        Assert.Equal("Delete previous settings" & XD &
-                     "Copy files to " & Destination & XD &
-                     "Set language to French" & XD &
-                     "Enable shell context menu" & XD &
-                     "Create Desktop Icon" & XD &
-                     "Generate Native Image for StartCenter.exe" & XD &
+        Assert.Equal("Delete previous settings" & CrLf &
+                     "Copy files to " & Destination & CrLf &
+                     "Set language to French" & CrLf &
+                     "Enable shell context menu" & CrLf &
+                     "Create Desktop Icon" & CrLf &
+                     "Generate Native Image for StartCenter.exe" & CrLf &
                      "Compiling assembly RegToySetup.Tests", InstallationInformation.Detail.Split(","c)(0))
     End Sub
 
@@ -69,8 +69,8 @@ Public Class InstallTests
         InstallationInformation.CreateStartMenuIcon = False
         InstallationInformation.CreateDesktopIcon = False
         Assert.True(Install(Blocked, "MineLor.dll"))
-        Assert.StartsWith("Copy files to " & Blocked & XD & "     Failed : ", InstallationInformation.Detail)
-        Assert.Contains("Generate Native Image for MineLor.dll" & XD & "Error compiling", InstallationInformation.Detail)
+        Assert.StartsWith("Copy files to " & Blocked & CrLf & "     Failed : ", InstallationInformation.Detail)
+        Assert.Contains("Generate Native Image for MineLor.dll" & CrLf & "Error compiling", InstallationInformation.Detail)
         Assert.Equal("Czech", Registry.CurrentUser.OpenSubKey(Utils.RTSubKey).GetValue("Language"))
     End Sub
 

@@ -64,7 +64,7 @@ Public Class WizardTests
     Sub WelcomeShowsTheDateAndTheInfoText()
         Using Window As Main = OpenMain()
             Dim Welcome As PWelcome = Page(Of PWelcome)(Window)
-            Assert.StartsWith("Current version is created on : 2009/1/25" & XD, Find(Of LinkLabel)(Welcome, "LLb").Text)
+            Assert.StartsWith("Current version is created on : 2009/1/25" & CrLf, Find(Of LinkLabel)(Welcome, "LLb").Text)
             Assert.StartsWith("RegToy is a suite of utilities", Find(Of TextBox)(Welcome, "TBinfo").Text)
             Assert.True(ShowsText(Find(Of Label)(Welcome, "Lb1")))
         End Using
@@ -155,17 +155,17 @@ Public Class WizardTests
             Click(Window, "Butnext")
             Click(Window, "Butnext")
             Dim Summary As TextBox = Find(Of TextBox)(Page(Of PReady)(Window), "TB")
-            Assert.Equal("Install RegToy for current user only" & XD & XD &
-                         "Destination location :" & XD & "     " & InstallationInformation.Path & XD & XD &
-                         "Create a Start Menu folder" & XD &
-                         "Language : " & InstallationInformation.SelectedLanguage & XD &
-                         "Delete previous version's custom setting" & XD &
-                         "Generate Native Image for : MineLor.dll , RegToy.exe , ShellExtension.exe ," & XD, Summary.Text)
+            Assert.Equal("Install RegToy for current user only" & CrLf & CrLf &
+                         "Destination location :" & CrLf & "     " & InstallationInformation.Path & CrLf & CrLf &
+                         "Create a Start Menu folder" & CrLf &
+                         "Language : " & InstallationInformation.SelectedLanguage & CrLf &
+                         "Delete previous version's custom setting" & CrLf &
+                         "Generate Native Image for : MineLor.dll , RegToy.exe , ShellExtension.exe ," & CrLf, Summary.Text)
             Click(Window, "Butback")
             Find(Of RadioButton)(Window, "RB3").Checked = True
             Click(Window, "Butnext")
-            Assert.EndsWith("Delete previous version's custom setting" & XD, Summary.Text)
-            Assert.StartsWith("Install RegToy for current user only" & XD & XD & "Destination", Summary.Text)
+            Assert.EndsWith("Delete previous version's custom setting" & CrLf, Summary.Text)
+            Assert.StartsWith("Install RegToy for current user only" & CrLf & CrLf & "Destination", Summary.Text)
         End Using
     End Sub
 
