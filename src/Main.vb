@@ -45,12 +45,12 @@ Friend Class Main
 
     Private Sub W_FinishNext() Handles W.FinishNext
         CurrentPage += 1
-        DetectBut()
+        UpdateButtons()
     End Sub
 
     Private Sub W_FinishBack() Handles W.FinishBack
         CurrentPage -= 1
-        DetectBut()
+        UpdateButtons()
     End Sub
 
     Private Sub W_FinishWizard() Handles W.FinishWizard
@@ -74,7 +74,7 @@ Friend Class Main
     ''' From Install on there is no Back or Cancel. Next is hidden only during Install and returns
     ''' on Complete as Finish.
     ''' </summary>
-    Private Sub DetectBut()
+    Private Sub UpdateButtons()
         Butback.Visible = CurrentPage < Page.Install
         Butcancel.Visible = CurrentPage < Page.Install
         Butnext.Visible = (Not CurrentPage = Page.Install)
