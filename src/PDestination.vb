@@ -10,7 +10,7 @@ Friend Class PDestination
         Else
             TB.Text = InstallationInformation.Path
         End If
-        Lbsize.Text = Lbsize.Text.Replace("[mb]", "6.3")
+        Lbsize.Text = Lbsize.Text.Replace("[mb]", Utils.InstallationSize)
         ' Everyone needs admin rights; Just me is checked by default, so non-admins still have a
         ' valid choice.
         RBall.Enabled = Utils.UserIsAdmin()

@@ -5,7 +5,7 @@ Friend Class PWelcome
 
     Private Sub PWelcome_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Fills the {0} placeholder left in the designer text.
-        LLb.Text = LLb.Text.Replace("{0}", "2009/1/25")
+        LLb.Text = LLb.Text.Replace("{0}", DateCreated)
     End Sub
 
     Private Sub LLb_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLb.LinkClicked
