@@ -98,7 +98,6 @@ Friend Class Main
 
     Function LoadIcon(ByVal File As String, ByVal ID As Integer, ByVal Width As Integer, ByVal Height As Integer) As Icon
         If File Is Nothing OrElse File.Length = 0 Then Return Nothing
-        If File.Length = 0 Then Return Nothing
         Dim CloseHandleWhenDone As Boolean = False
         ' For the running executable the module is already loaded, so LoadLibrary is normally
         ' skipped.

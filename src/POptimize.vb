@@ -21,11 +21,6 @@ Friend Class POptimize
             RB3.Checked = True
             Me.Enabled = False
         End If
-
-        If Not UserIsAdmin() Then
-            RB3.Checked = True
-            Me.Enabled = False
-        End If
     End Sub
 
     ''' <summary>

@@ -80,7 +80,7 @@ Friend Class POptions
         Dim Email As String
     End Structure
 
-    Private Sub CbBlang_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CbB.SelectedIndexChanged, CbB.SelectedIndexChanged
+    Private Sub CbBlang_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CbB.SelectedIndexChanged
         ' Index 0 is the designer's item, which has no LangInfo entry.
         If CbB.SelectedIndex = 0 Then
             Lblang1.Text = "My mother language"
