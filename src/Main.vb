@@ -88,7 +88,6 @@ Friend Class Main
     Private Sub DrawBackground()
         Dim g As Graphics = Graphics.FromImage(BackgroundImage)
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
-        Dim ColorBack As Color = Drawing.Color.FromArgb(10, 36, 150)
         g.DrawIcon(Icon, 10, 0)
         g.DrawString("RegToy Setup . Version 0.7.0.0", New Font("Verdana", 16, FontStyle.Bold), New SolidBrush(ForeColor), 60, 15)
         ' Height is the outer form height, including the border, not the 400 client height.
@@ -118,6 +117,6 @@ Friend Class Main
     End Function
 
     Shared Function MakeIntResource(ByVal res As Integer) As Integer
-        Return ((65535) And res)
+        Return 65535 And res
     End Function
 End Class

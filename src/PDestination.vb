@@ -19,7 +19,7 @@ Friend Class PDestination
     Private Sub Butbrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Butbrowse.Click
         If FBD.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Appends a RegToy subfolder so files don't spill into the chosen folder.
-            TB.Text = FBD.SelectedPath & "\" & "RegToy"
+            TB.Text = FBD.SelectedPath & "\RegToy"
         End If
     End Sub
 

@@ -26,7 +26,7 @@ Friend Class POptions
 
 #Region "Language"
 
-    Private LLang As New List(Of POptions.LangInfo)
+    Private LLang As New List(Of LangInfo)
 
     ''' <summary>
     ''' Each entry needs four pipe-separated fields: language, credit line, web page and email.

@@ -167,7 +167,7 @@ Public Class ShellShortcut
         Set(ByVal value As Keys)
             ' A hotkey without Ctrl, Shift or Alt is rejected before anything is written.
             If (value And Keys.Modifiers) = 0 Then Throw New ArgumentException("Hotkey must include a modifier key.")
-            Dim HotKey As Short = CType(CType((CType(value, Integer) And &HFFFF0000) / 256, Short) Or CType(CType(value, Integer) And &HFFFF, Short), Short)
+            Dim HotKey As Short = CType((CType(value, Integer) And &HFFFF0000) / 256, Short) Or CType(CType(value, Integer) And &HFFFF, Short)
             ISL.SetHotkey(HotKey)
         End Set
     End Property
@@ -214,7 +214,7 @@ Public Class ShellShortcut
 
     Public ReadOnly Property ShellLink() As IShellLink
         Get
-            Return CType(ISL, IShellLink)
+            Return ISL
         End Get
     End Property
 

@@ -1,4 +1,3 @@
-Imports RegToySetup.Utils
 Imports System.Security.Principal
 
 <CLSCompliant(True)> Friend NotInheritable Class Utils
@@ -37,9 +36,8 @@ Imports System.Security.Principal
     ''' elevation gets False.
     ''' </summary>
     Public Shared Function UserIsAdmin() As Boolean
-        Dim WINp As WindowsPrincipal = _
-            New WindowsPrincipal(WindowsIdentity.GetCurrent())
-        Return WINp.IsInRole(WindowsBuiltInRole.Administrator)
+        Dim Principal As New WindowsPrincipal(WindowsIdentity.GetCurrent())
+        Return Principal.IsInRole(WindowsBuiltInRole.Administrator)
     End Function
 
 End Class

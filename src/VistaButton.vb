@@ -32,7 +32,6 @@ Public Class VistaButton
     Public NormalColors, HoverColors, PressedColors As New ButtonColors
 
     Protected Overrides Sub OnPaint(ByVal pevent As System.Windows.Forms.PaintEventArgs)
-        Dim g As Graphics = pevent.Graphics
         Dim colors As ButtonColors = NormalColors
         ' A state outside these three keeps the normal colors.
         Select Case state
