@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 
 ''' <summary>
-''' The wizard's jobs, through Main and its pages as the program joins them.
+''' The wizard's pages in turn, through Main as the program joins them.
 ''' </summary>
 Public Class WizardTests
 
